@@ -11,6 +11,12 @@ Public Class XCopyForm
     Public Sub New()        'constructor for form
         MyBase.New()
         InitializeComponent()
+        ' The menu items are joined here, once: Mono raises Load again whenever the handle is
+        ' recreated, as setting ShowInTaskbar does.
+        AddHandler ShowTrayIcon1.Click, AddressOf Me.ShowTrayIcon_Click
+        AddHandler ShowTrayIcon.Click, AddressOf Me.ShowTrayIcon_Click
+        AddHandler ShowTaskbar.Click, AddressOf Me.ShowInTaskbar_Click
+        AddHandler ShowTaskbar1.Click, AddressOf Me.ShowInTaskbar_Click
 
     End Sub
 
@@ -81,12 +87,8 @@ Public Class XCopyForm
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        'center form, handler for selected indices and checks
+        'center form
         Me.CenterToScreen()
-        AddHandler ShowTrayIcon1.Click, AddressOf Me.ShowTrayIcon_Click
-        AddHandler ShowTrayIcon.Click, AddressOf Me.ShowTrayIcon_Click
-        AddHandler ShowTaskbar.Click, AddressOf Me.ShowInTaskbar_Click
-        AddHandler ShowTaskbar1.Click, AddressOf Me.ShowInTaskbar_Click
 
 
     End Sub
@@ -162,11 +164,11 @@ Public Class XCopyForm
 
                     If Array.LastIndexOf(CanCopy, FileExt) > -1 Then
                         Dim newfile As String
-                        Dim FileArray() As String = file.Split("\")
+                        Dim FileArray() As String = file.Split(Path.DirectorySeparatorChar)
                         Dim numArrayItems As Integer = FileArray.Length
-                        ' The last segment after splitting on a backslash is the bare file name,
+                        ' The last segment after splitting on the separator is the bare file name,
                         ' so the file keeps its name in the destination folder.
-                        newfile = ToDirPath & "\" & FileArray.GetValue(numArrayItems - 1)
+                        newfile = ToDirPath & Path.DirectorySeparatorChar & FileArray.GetValue(numArrayItems - 1)
                         If System.IO.File.Exists(newfile) Then
                             ' File.Copy with overwrite fails on a read-only destination, so its
                             ' attributes are first replaced with Archive alone, which also clears
@@ -188,9 +190,9 @@ Public Class XCopyForm
 
 
                     Dim newfile As String
-                    Dim FileArray() As String = file.Split("\")
+                    Dim FileArray() As String = file.Split(Path.DirectorySeparatorChar)
                     Dim numArrayItems As Integer = FileArray.Length
-                    newfile = ToDirPath & "\" & FileArray.GetValue(numArrayItems - 1)
+                    newfile = ToDirPath & Path.DirectorySeparatorChar & FileArray.GetValue(numArrayItems - 1)
 
                     If System.IO.File.Exists(newfile) Then
                         If System.IO.File.GetAttributes(newfile) And FileAttributes.ReadOnly Then
@@ -239,9 +241,9 @@ Public Class XCopyForm
         DeleteProgress(ToDirPath, NumFiles)
 
         For Each ToFile In ToFiles
-            SplitFiles = ToFile.Split("\")
+            SplitFiles = ToFile.Split(Path.DirectorySeparatorChar)
             FileName = (SplitFiles.GetValue(SplitFiles.Length - 1))
-            NewFile = FromDirPath & "\" & FileName
+            NewFile = FromDirPath & Path.DirectorySeparatorChar & FileName
             ' When the matching source folder does not exist, no file matches, so every file in
             ' that destination folder is offered for deletion.
             If Not File.Exists(NewFile) Then
@@ -271,8 +273,8 @@ Public Class XCopyForm
             Dim DirArray() As String
             Dim DirPath As Object
             For Each ToDirectory In ToDirectories
-                DirArray = ToDirectory.Split("\")
-                DirPath = FromDirPath + "\" + DirArray.GetValue(DirArray.Length - 1)
+                DirArray = ToDirectory.Split(Path.DirectorySeparatorChar)
+                DirPath = FromDirPath + Path.DirectorySeparatorChar + DirArray.GetValue(DirArray.Length - 1)
                 RemoveOldFiles(ToDirectory, DirPath)
 
 
@@ -289,9 +291,9 @@ Public Class XCopyForm
     Private Function IsUpdateChanged(ByVal FromFilePath As String, ByVal ToDirPath As String) As Boolean
 
         If SwitchOptions.SelectedIndices.Contains(0) Then
-            Dim FileArray() As String = FromFilePath.Split("\")
+            Dim FileArray() As String = FromFilePath.Split(Path.DirectorySeparatorChar)
             Dim numArrayItems As Integer = FileArray.Length
-            Dim NewFile As String = ToDirPath & "\" & FileArray.GetValue(numArrayItems - 1)
+            Dim NewFile As String = ToDirPath & Path.DirectorySeparatorChar & FileArray.GetValue(numArrayItems - 1)
 
             If File.Exists(NewFile) Then
                 If File.GetLastWriteTime(NewFile) < File.GetLastWriteTime(FromFilePath) Then
@@ -339,9 +341,9 @@ Public Class XCopyForm
     Private Function IsInToDirectory(ByVal FromFilePath As String, ByVal ToDirPath As String) As Boolean
 
         If SwitchOptions.SelectedIndices.Contains(2) Then
-            Dim FileArray() As String = FromFilePath.Split("\")
+            Dim FileArray() As String = FromFilePath.Split(Path.DirectorySeparatorChar)
             Dim numArrayItems As Integer = FileArray.Length
-            Dim NewFile As String = ToDirPath & "\" & FileArray.GetValue(numArrayItems - 1)
+            Dim NewFile As String = ToDirPath & Path.DirectorySeparatorChar & FileArray.GetValue(numArrayItems - 1)
 
             If File.Exists(NewFile) Then
                 Return True
@@ -361,7 +363,6 @@ Public Class XCopyForm
         Dim FromDir As String
 
         If FromSubDirs.Length = 0 Then
-            CopyFiles(FromDirPath, ToDirPath)
             Exit Sub
         Else
 
@@ -378,16 +379,16 @@ Public Class XCopyForm
 
                         Results.NumSubDirCopied = Results.NumSubDirCopied + 1
                         'added to try default bypass dir creation
-                        Dim DirArray() As String = FromDir.Split("\")
+                        Dim DirArray() As String = FromDir.Split(Path.DirectorySeparatorChar)
                         Dim DirName As String = DirArray(DirArray.Length - 1)
-                        Dim NewDirPath As Object = ToDirPath & "\" & DirName
+                        Dim NewDirPath As Object = ToDirPath & Path.DirectorySeparatorChar & DirName
                         ' The destination folder is created before any copy because File.Copy does
                         ' not create missing folders.
                         If Not Directory.Exists(NewDirPath) Then
                             Directory.CreateDirectory(NewDirPath)
                         End If
 
-                        If (Directory.GetFiles(NewDirPath)).Length > 0 Then
+                        If (Directory.GetFiles(FromDir)).Length > 0 Then
                             CopyFiles(FromDir, NewDirPath)
 
                         End If
@@ -400,9 +401,10 @@ Public Class XCopyForm
                 Else
 
 
-                    Dim DirArray() As String = FromDir.Split("\")
+                    Dim DirArray() As String = FromDir.Split(Path.DirectorySeparatorChar)
                     Dim DirName As String = DirArray(DirArray.Length - 1)
-                    Dim NewDirPath As Object = ToDirPath & "\" & DirName
+                    Dim NewDirPath As Object = ToDirPath & Path.DirectorySeparatorChar & DirName
+                    Results.NumSubDirCopied = Results.NumSubDirCopied + 1
                     If Not Directory.Exists(NewDirPath) Then
                         Directory.CreateDirectory(NewDirPath)
                     End If
@@ -669,6 +671,7 @@ Public Class XCopyForm
 
                 Counter = 0
 
+                ToBox.Items.RemoveAt(0)
                 Do Until Counter >= 20
                     If Not XMLDoc.DocumentElement.FirstChild("ToCache_" & Counter).InnerText = "" Then
                         ToBox.Items.Add(XMLDoc.DocumentElement.FirstChild("ToCache_" & Counter).InnerText)
