@@ -45,8 +45,11 @@ Friend Module Driver
                 Next
             End Sub
         Ticker.Start()
-        Click()
-        Ticker.Dispose()
+        Try
+            Click()
+        Finally
+            Ticker.Dispose()
+        End Try
         Return Shown
     End Function
 
