@@ -215,7 +215,7 @@ Public Class XCopyForm
             ProgressBar.Value += 1
             ' The percentage is taken per folder; for example, 3 of 8 files gives 37.50.
             Dim iProgress As Object = FormatNumber(ProgressBar.Value / ProgressBar.Maximum * 100, 2)
-            ProgressLabel.Text = ProgressLabel.Text & " " & iProgress & "% Complete"
+            ProgressLabel.Text = "Copying files from " & FromDirPath & "... " & iProgress & "% Complete"
 
         Next
 
@@ -263,7 +263,7 @@ Public Class XCopyForm
             'code for progress bar
             ProgressBar.Value += 1
             Dim iProgress As Object = FormatNumber(ProgressBar.Value / ProgressBar.Maximum * 100, 2)
-            ProgressLabel.Text = ProgressLabel.Text + iProgress
+            ProgressLabel.Text = "Deleting files from " & ToDirPath & "..." & iProgress
         Next
         ' Subfolders are only processed when a folder option (3 or 4) is selected, matching what
         ' the copy step walked.
@@ -657,7 +657,7 @@ Public Class XCopyForm
                 Loop
                 Counter = 0
 
-                FromBox.Items.RemoveAt(0)
+                FromBox.Items.Clear()
                 ' The lists are read in slot order and stop at the first empty slot, with at most
                 ' 20 entries.
                 Do Until Counter >= 20
@@ -671,7 +671,7 @@ Public Class XCopyForm
 
                 Counter = 0
 
-                ToBox.Items.RemoveAt(0)
+                ToBox.Items.Clear()
                 Do Until Counter >= 20
                     If Not XMLDoc.DocumentElement.FirstChild("ToCache_" & Counter).InnerText = "" Then
                         ToBox.Items.Add(XMLDoc.DocumentElement.FirstChild("ToCache_" & Counter).InnerText)

@@ -12,6 +12,8 @@ Public Class SettingsTests
             Form.AllSettings.PerformClick()
         End Using
         Using Form As XCopyForm = NewForm(Fresh:=False)
+            ' Loading again replaces both lists instead of adding to them.
+            Form.LoadSettings.PerformClick()
             Form.LoadSettings.PerformClick()
             Assert.Equal({1, 4}, Form.SwitchOptions.SelectedIndices.Cast(Of Integer)())
             Assert.Equal({"/from", "C:\"}, Form.FromBox.Items.Cast(Of String)())
