@@ -537,7 +537,7 @@ Public Class XCopyForm
     End Sub
 
 
-    Private Sub MinimizeOption_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinimizeWindow.Click
+    Private Sub MinimizeWindow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinimizeWindow.Click
         WindowState = FormWindowState.Minimized
     End Sub
 
